@@ -4,17 +4,14 @@
 ''' </summary>
 Public Class claseCalcularEdad
     Public Sub Calcular_Edad()
-        Dim datAnt As Date = mdatFecFin.AddMonths(-1)
-        mintAnos = mdatFecFin.Year - mdatFecIni.Year
-        mintMeses = mdatFecFin.Month - mdatFecIni.Month
-        mintDias = mdatFecFin.Day - mdatFecIni.Day
-        If mintDias < 0 Then
-            mintMeses -= 1
-            mintDias += Date.DaysInMonth(datAnt.Year, datAnt.Month)
-        End If
-        If mintMeses < 0 Then
-            mintAnos -= 1
-            mintMeses += 12
-        End If
+        Dim datFin As Date = mdatFecFin.Date
+        mintAnos = datFin.Year - mdatFecIni.Year
+        If mdatFecIni.Date.AddYears(mintAnos) > datFin Then mintAnos -= 1
+        Dim datAniversario As Date = mdatFecIni.Date.AddYears(mintAnos)
+        mintMeses = 0
+        While datAniversario.AddMonths(mintMeses + 1) <= datFin
+            mintMeses += 1
+        End While
+        mintDias = (datFin - datAniversario.AddMonths(mintMeses)).Days
     End Sub
 End Class

@@ -1,0 +1,84 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+
+''' <summary>
+''' Runs once before the tests: the working directory /tmp (so the program's drive is /t), its
+''' folders, the settings as the start reads them, and an empty database.
+''' </summary>
+<SetUpFixture>
+Public Class Preparacion
+    <OneTimeSetUp>
+    Public Sub Preparar()
+        IO.Directory.SetCurrentDirectory("/tmp")
+        For Each strCarpeta In {"/t/VelmoraDocs/Pdv/Archivos", "/t/SierraDocs/RecompensasISO", "/t/SierraDocs/Imag"}
+            IO.Directory.CreateDirectory(strCarpeta)
+        Next
+        Inicio.Cargar_Configuracion()
+        For Each strTabla In {"VipCdx", "VipCli", "VipGpo"}
+            Ayuda.Escalar("DELETE FROM " & strTabla)
+        Next
+        Ayuda.Escalar("DELETE FROM SegReg", modstrCnnBDSEG)
+    End Sub
+End Class
+
+Public Module Ayuda
+    Public Mensajes As New List(Of String)
+    Public Respuestas As New Queue(Of DialogResult)
+
+    ''' <summary>
+    ''' Runs accion and answers each message box it opens, with the next queued answer or Yes, and
+    ''' keeps the message texts in Mensajes.
+    ''' </summary>
+    Public Sub ConRespuestas(ByVal accion As Action, ByVal ParamArray resp() As DialogResult)
+        Mensajes.Clear()
+        Respuestas.Clear()
+        For Each r In resp
+            Respuestas.Enqueue(r)
+        Next
+        Dim tmr As New Timer With {.Interval = 50}
+        AddHandler tmr.Tick, AddressOf Responder
+        tmr.Start()
+        Try
+            accion()
+        Finally
+            tmr.Stop()
+            tmr.Dispose()
+        End Try
+    End Sub
+
+    Private Sub Responder(ByVal sender As Object, ByVal e As EventArgs)
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToList
+            If frm.GetType.Name = "MessageBoxForm" AndAlso frm.Visible AndAlso frm.DialogResult = DialogResult.None Then
+                Mensajes.Add(CStr(frm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)))
+                frm.DialogResult = If(Respuestas.Count > 0, Respuestas.Dequeue, DialogResult.Yes)
+            End If
+        Next
+    End Sub
+
+    Public Function Abrir(Of T As {Form, New})() As T
+        Dim frm As New T
+        ConRespuestas(Sub() frm.Show())
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    Public Sub Tecla(ByVal ctl As Control, ByVal k As Keys)
+        GetType(Control).GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ctl, {New KeyEventArgs(k)})
+    End Sub
+
+    Public Sub Clic(ByVal btn As ToolStripItem, ByVal ParamArray resp() As DialogResult)
+        ConRespuestas(Sub() btn.PerformClick(), resp)
+    End Sub
+
+    Public Function Escalar(ByVal strSql As String, Optional ByVal strCnn As String = Nothing) As Object
+        Using cnn As New SqlConnection(If(strCnn, modstrcnnBDVIP))
+            cnn.Open()
+            Return New SqlCommand(strSql, cnn).ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>The newest security log entry: type and activity.</summary>
+    Public Function UltimaSeguridad() As String
+        Return Escalar("SELECT SegReg_Tip || ' ' || SegReg_Act FROM SegReg ORDER BY SegReg_Con DESC LIMIT 1", modstrCnnBDSEG)
+    End Function
+End Module
