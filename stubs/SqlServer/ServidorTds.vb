@@ -458,6 +458,7 @@ Module ServidorTds
                 sal.Write(bytMagnitud, 0, 16)
             Case TIPO_FECHA
                 Dim datFecha As Date = obj
+                sal.WriteByte(8)
                 sal.Write(BitConverter.GetBytes((datFecha.Date - datBase).Days), 0, 4)
                 sal.Write(BitConverter.GetBytes(CUInt(Math.Round(datFecha.TimeOfDay.TotalMilliseconds * 0.3))), 0, 4)
         End Select
