@@ -656,13 +656,13 @@ Public Class frmRec_AltaPuntos
                 davCdx = dasCdx.Tables("tblGrid").DefaultView
                 grdCdx.DataSource = davCdx
 
-                Try
-                    ' This selects the last row. On an empty view the index -1 is rejected and the
-                    ' error is swallowed.
-                    grdCdx.CurrentRowIndex = davCdx.Count - 1
-                Catch exc As Exception
-                End Try
-                If grdCdx.CurrentRowIndex <> -1 Then
+                ' This selects the last row. An empty view has none: under mono the index -1
+                ' leaves the grid unable to move its current row again.
+                If davCdx.Count > 0 Then
+                    Try
+                        grdCdx.CurrentRowIndex = davCdx.Count - 1
+                    Catch exc As Exception
+                    End Try
                     grdCdx.Select(grdCdx.CurrentRowIndex)
                 End If
             End If

@@ -59,6 +59,7 @@ Public Module Ayuda
         Dim frm As New T
         ConRespuestas(Sub() frm.Show())
         Application.DoEvents()
+        Assert.IsEmpty(Mensajes, "Mensajes al abrir " & frm.Name)
         Return frm
     End Function
 

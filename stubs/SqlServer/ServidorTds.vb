@@ -331,7 +331,14 @@ Module ServidorTds
                 If rdr.FieldCount = 0 Then
                     If Not bolEnProc Then EscribirDone(resultado, &H10, Math.Max(rdr.RecordsAffected, 0))
                 Else
-                    Dim lstFilas As New List(Of Object())
+                    Dim lstFilas As New List(Of Object()), strTipos(rdr.FieldCount - 1) As String
+                    For i As Integer = 0 To rdr.FieldCount - 1
+                        Try
+                            strTipos(i) = rdr.GetDataTypeName(i)
+                        Catch ex As IndexOutOfRangeException
+                            strTipos(i) = ""
+                        End Try
+                    Next
                     While rdr.Read()
                         Dim fila(rdr.FieldCount - 1) As Object
                         For i As Integer = 0 To rdr.FieldCount - 1
@@ -339,7 +346,7 @@ Module ServidorTds
                         Next
                         lstFilas.Add(fila)
                     End While
-                    EscribirResultado(cnn, rdr, lstFilas, resultado)
+                    EscribirResultado(cnn, rdr, strTipos, lstFilas, resultado)
                     EscribirDone(resultado, If(bolEnProc, &H11, &H10), lstFilas.Count)
                 End If
             End Using
@@ -375,12 +382,12 @@ Module ServidorTds
     ''' A column's type: its declared type; for MIN, MAX or SUM of a column, that column's type;
     ''' COUNT is int; else what its values are.
     ''' </summary>
-    Private Function TipoColumna(ByVal cnn As SqliteConnection, ByVal rdr As SqliteDataReader, ByVal i As Integer, ByVal lstFilas As List(Of Object())) As Columna
+    Private Function TipoColumna(ByVal cnn As SqliteConnection, ByVal strTipo As String, ByVal strNombre As String, ByVal i As Integer, ByVal lstFilas As List(Of Object())) As Columna
         Dim col As Columna
-        If TipoDeclarado(rdr.GetDataTypeName(i), col) Then Return col
-        Dim m = Regex.Match(rdr.GetName(i), "^\s*(MIN|MAX|SUM|COUNT)\s*\(\s*(\w+)\s*\)\s*$", RegexOptions.IgnoreCase)
+        If TipoDeclarado(strTipo, col) Then Return col
+        Dim m = Regex.Match(strNombre, "^\s*(MIN|MAX|SUM|COUNT)\s*\(\s*(\w+)\s*\)\s*$", RegexOptions.IgnoreCase)
         If m.Success AndAlso m.Groups(1).Value.ToUpper <> "COUNT" Then
-            Using cmd As New SqliteCommand("SELECT type FROM sqlite_master t, pragma_table_info(t.name) c WHERE t.type = 'table' AND c.name = @Col", cnn)
+            Using cmd As New SqliteCommand("SELECT c.type FROM sqlite_master t, pragma_table_info(t.name) c WHERE t.type = 'table' AND c.name = @Col", cnn)
                 cmd.Parameters.Add(New SqliteParameter("@Col", m.Groups(2).Value))
                 If TipoDeclarado(Convert.ToString(cmd.ExecuteScalar()), col) Then Return col
             End Using
@@ -399,12 +406,12 @@ Module ServidorTds
         Return col
     End Function
 
-    Private Sub EscribirResultado(ByVal cnn As SqliteConnection, ByVal rdr As SqliteDataReader, ByVal lstFilas As List(Of Object()), ByVal sal As MemoryStream)
+    Private Sub EscribirResultado(ByVal cnn As SqliteConnection, ByVal rdr As SqliteDataReader, ByVal strTipos As String(), ByVal lstFilas As List(Of Object()), ByVal sal As MemoryStream)
         Dim cols(rdr.FieldCount - 1) As Columna
         sal.WriteByte(&H81)
         EscribirU16(sal, cols.Length)
         For i As Integer = 0 To cols.Length - 1
-            cols(i) = TipoColumna(cnn, rdr, i, lstFilas)
+            cols(i) = TipoColumna(cnn, strTipos(i), rdr.GetName(i), i, lstFilas)
             sal.Write(New Byte() {0, 0, 0, 0, 1, 0, cols(i).Tipo}, 0, 7)
             Select Case cols(i).Tipo
                 Case TIPO_NVARCHAR
