@@ -1065,7 +1065,10 @@ Public Class frmRec_AltaClientes
             writer.Options.Width = 150
             writer.Options.Margin = 1
             Dim bmp = writer.Write(str)
-            bmp.Save(Mid(CurDir(), 1, 2) & "\VelmoraDocs\QRcode_RecVelmora.jpg", System.Drawing.Imaging.ImageFormat.Png)
+            ' Saved through a file stream, whose path mono maps like the other file functions.
+            Using stmQr As New FileStream(Mid(CurDir(), 1, 2) & "\VelmoraDocs\QRcode_RecVelmora.jpg", FileMode.Create)
+                bmp.Save(stmQr, System.Drawing.Imaging.ImageFormat.Png)
+            End Using
         Catch ex As Exception
         End Try
     End Sub

@@ -24,6 +24,7 @@ End Class
 Public Module Ayuda
     Public Mensajes As New List(Of String)
     Public Respuestas As New Queue(Of DialogResult)
+    Public Dialogo As FileDialog, ArchivoElegido As String
 
     ''' <summary>
     ''' Runs accion and answers each message box it opens, with the next queued answer or Yes, and
@@ -51,9 +52,26 @@ Public Module Ayuda
             If frm.GetType.Name = "MessageBoxForm" AndAlso frm.Visible AndAlso frm.DialogResult = DialogResult.None Then
                 Mensajes.Add(CStr(frm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)))
                 frm.DialogResult = If(Respuestas.Count > 0, Respuestas.Dequeue, DialogResult.Yes)
+            ElseIf TypeOf frm Is frmRec_ImpReportes AndAlso frm.Visible Then
+                Mensajes.Add(CType(frm, frmRec_ImpReportes).CrystalReportViewer1.txtReporte.Text)
+                frm.Close()
             End If
         Next
+        If Dialogo IsNot Nothing AndAlso Campo(Of Form)(Dialogo, "form") IsNot Nothing AndAlso Campo(Of Form)(Dialogo, "form").Visible Then
+            Campo(Of ComboBox)(Dialogo, "fileNameComboBox").Text = ArchivoElegido
+            Campo(Of Button)(Dialogo, "openSaveButton").PerformClick()
+            Dialogo = Nothing
+        End If
     End Sub
+
+    ''' <summary>A private field of obj, read through reflection.</summary>
+    Public Function Campo(Of T)(ByVal obj As Object, ByVal strNombre As String) As T
+        Dim tipo As Type = obj.GetType
+        While tipo.GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Instance) Is Nothing
+            tipo = tipo.BaseType
+        End While
+        Return tipo.GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(obj)
+    End Function
 
     Public Function Abrir(Of T As {Form, New})() As T
         Dim frm As New T
