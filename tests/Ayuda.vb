@@ -52,6 +52,9 @@ Public Module Ayuda
             If frm.GetType.Name = "MessageBoxForm" AndAlso frm.Visible AndAlso frm.DialogResult = DialogResult.None Then
                 Mensajes.Add(CStr(frm.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)))
                 frm.DialogResult = If(Respuestas.Count > 0, Respuestas.Dequeue, DialogResult.Yes)
+            ElseIf frm.Text = "Clave de acceso..." AndAlso frm.Visible AndAlso frm.DialogResult = DialogResult.None Then
+                Todos(frm).OfType(Of TextBox).First.Text = "0000"
+                frm.DialogResult = DialogResult.OK
             ElseIf TypeOf frm Is frmRec_ImpReportes AndAlso frm.Visible Then
                 Mensajes.Add(CType(frm, frmRec_ImpReportes).CrystalReportViewer1.txtReporte.Text)
                 frm.Close()
@@ -71,6 +74,10 @@ Public Module Ayuda
             tipo = tipo.BaseType
         End While
         Return tipo.GetField(strNombre, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(obj)
+    End Function
+
+    Public Function Todos(ByVal ctl As Control) As IEnumerable(Of Control)
+        Return ctl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(Todos(c)))
     End Function
 
     Public Function Abrir(Of T As {Form, New})() As T
