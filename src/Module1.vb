@@ -116,6 +116,25 @@ Module Module1
     End Sub
 
     ''' <summary>
+    ''' Binds a read-only grid to dav, or only unbinds it when dav is Nothing. Under mono a DataGrid
+    ''' keeps the row numbers it selected and the rows it drew from the list it showed before, and
+    ''' edits an empty list as if it had a new-row line: so its selection is cleared while it still
+    ''' matches that list, a view's filter is changed while no grid shows it, and no new row is
+    ''' allowed.
+    ''' </summary>
+    Sub Enlaza_grid(ByVal grd As DataGrid, ByVal dav As DataView)
+        If grd.DataSource IsNot Nothing Then
+            For intRen As Integer = 0 To grd.BindingContext(grd.DataSource).Count - 1
+                If grd.IsSelected(intRen) Then grd.UnSelect(intRen)
+            Next
+            grd.DataSource = Nothing
+        End If
+        If dav Is Nothing Then Exit Sub
+        dav.AllowNew = False
+        grd.DataSource = dav
+    End Sub
+
+    ''' <summary>
     ''' The bound is the highest index, so this array holds six entries, 0 to 5.
     ''' </summary>
     Public modGRPlu(5) As String 'REPORTES DEL MODULO DE PRODUCCION

@@ -642,7 +642,7 @@ Public Class frmRec_AltaClientes
             If Not dasCli Is Nothing Then
                 davCli = New DataView()
                 davCli = dasCli.Tables("tabCli").DefaultView()
-                Me.grdCli.DataSource = davCli
+                Enlaza_grid(grdCli, davCli)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -652,7 +652,9 @@ Public Class frmRec_AltaClientes
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
-        davCli.Sort = "aOrd"
+        ' A second key leaves the view with no single sort column, which mono's DataGrid would look
+        ' for among its own on a header click; aOrd is not one of them.
+        davCli.Sort = "aOrd, aCve"
         Me.lblReg.Text = davCli.Count.ToString
     End Sub
 

@@ -312,7 +312,7 @@ Public Class frmRec_AltaGrupos
             If Not (dasGpo Is Nothing) Then
                 davGpo = New DataView
                 davGpo = dasGpo.Tables("tabGpo").DefaultView
-                grdGpo.DataSource = davGpo
+                Enlaza_grid(grdGpo, davGpo)
             End If
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

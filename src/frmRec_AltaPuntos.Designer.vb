@@ -56,7 +56,7 @@ Partial Class frmRec_AltaPuntos
     Friend WithEvents txtSuc As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents dtpFec As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dtpFec As LanviVik.DateTimePickerInRange
     Friend WithEvents txtPun As System.Windows.Forms.TextBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents txtFol As System.Windows.Forms.TextBox
@@ -101,7 +101,7 @@ Partial Class frmRec_AltaPuntos
         Me.cmnCli = New System.Windows.Forms.ContextMenu
         Me.cnmConCli = New System.Windows.Forms.MenuItem
         Me.lblNom = New System.Windows.Forms.Label
-        Me.dtpFec = New System.Windows.Forms.DateTimePicker
+        Me.dtpFec = New LanviVik.DateTimePickerInRange
         Me.txtPun = New System.Windows.Forms.TextBox
         Me.txtPunUti = New System.Windows.Forms.TextBox
         Me.txtSuc = New System.Windows.Forms.TextBox

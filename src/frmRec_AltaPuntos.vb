@@ -654,7 +654,7 @@ Public Class frmRec_AltaPuntos
             If Not dasCdx Is Nothing Then
                 davCdx = New DataView
                 davCdx = dasCdx.Tables("tblGrid").DefaultView
-                grdCdx.DataSource = davCdx
+                Enlaza_grid(grdCdx, davCdx)
 
                 ' This selects the last row. An empty view has none: under mono the index -1
                 ' leaves the grid unable to move its current row again.
@@ -677,7 +677,9 @@ Public Class frmRec_AltaPuntos
         End Try
 
         ''Ordena el dataview	
-        davCdx.Sort = "aOrd"
+        ' A second key leaves the view with no single sort column, which mono's DataGrid would look
+        ' for among its own on a header click; aOrd is not one of them.
+        davCdx.Sort = "aOrd, aCve"
         lblReg.Text = davCdx.Count.ToString
     End Sub
     Private Sub Calcular_Totales()

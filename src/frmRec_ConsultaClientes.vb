@@ -180,8 +180,9 @@ Public Class frmRec_ConsultaClientes
     End Sub
 
     Private Sub Procesa_grid()      'Rutina para filtrar grid
+        Enlaza_grid(grdCli, Nothing)
         Ejecuta_Proceso()
-        grdCli.DataSource = davCli
+        Enlaza_grid(grdCli, davCli)
         ' Overwrites the count Ejecuta_Proceso computed with the number of rows visible in davCli.
         lblTotal.Text = davCli.Count.ToString   'Total de registros del dataview
     End Sub
@@ -349,7 +350,7 @@ Public Class frmRec_ConsultaClientes
             If Not dasCli Is Nothing Then
                 davCli = New DataView
                 davCli = dasCli.Tables("grdCliente").DefaultView
-                grdCli.DataSource = Me.davCli
+                Enlaza_grid(grdCli, davCli)
             End If
 
         Catch exc As Exception
@@ -361,7 +362,9 @@ Public Class frmRec_ConsultaClientes
             cnnBDVIP.Dispose()
         End Try
         ' Sorts by aOrd; this runs even when loading failed.
-        davCli.Sort = "aOrd"                        'Ordena grid por nombre
+        ' A second key leaves the view with no single sort column, which mono's DataGrid would look
+        ' for among its own on a header click; aOrd is not one of them.
+        davCli.Sort = "aOrd, aCve"                        'Ordena grid por nombre
         lblTotal.Text = davCli.Count.ToString 'Total de registros del dataview
     End Sub
 

@@ -128,7 +128,7 @@ Public Class frmRec_ConsultaGrupos
             Else
                 davGrupo = New DataView
                 davGrupo = dasGrupo.Tables("grdGrupo").DefaultView
-                Me.grdGrupo.DataSource = davGrupo
+                Enlaza_grid(grdGrupo, davGrupo)
             End If
 
         Catch ex As Exception

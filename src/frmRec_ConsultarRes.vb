@@ -144,8 +144,9 @@ Public Class frmRec_ConsultarRes
         Me.Close()
     End Sub
     Private Sub Procesa_grid()
+        Enlaza_grid(grdCli, Nothing)
         Call Ejecuta_Proceso()
-        grdCli.DataSource = davCli
+        Enlaza_grid(grdCli, davCli)
         lblTotal.Text = davCli.Count.ToString()
     End Sub
     Private Sub Ejecuta_Proceso()
@@ -287,7 +288,7 @@ Public Class frmRec_ConsultarRes
                 ' set earlier.
                 davCli = New DataView()
                 davCli = dasCli.Tables("grdCliente").DefaultView
-                grdCli.DataSource = davCli
+                Enlaza_grid(grdCli, davCli)
             End If
         Catch excp As Exception
             MessageBox.Show("Error al exhibir grid: " & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -297,7 +298,9 @@ Public Class frmRec_ConsultarRes
             cnnBDVIP.Close()
             cnnBDVIP.Dispose()
         End Try
-        davCli.Sort = "aOrd"
+        ' A second key leaves the view with no single sort column, which mono's DataGrid would look
+        ' for among its own on a header click; aOrd is not one of them.
+        davCli.Sort = "aOrd, aCve"
         lblTotal.Text = davCli.Count.ToString()
     End Sub
     Private Sub Cargar_Grid()
@@ -596,8 +599,9 @@ siguiente_a3:
                                 " AND aAbo = " & PreparaStr(0) &
                                 " AND aSal = " & PreparaStr(0) & ")"
         End Select
+        Enlaza_grid(grdCli, Nothing)
         davCli.RowFilter = strFiltro
-        grdCli.DataSource = davCli
+        Enlaza_grid(grdCli, davCli)
         lblTotal.Text = davCli.Count.ToString()
     End Sub
     Private Sub Parametros_ProgressBar()
@@ -679,6 +683,9 @@ siguiente_a3:
         ' showing before.
         Call Exhibe_grid()
         Call Cargar_Grid()
+        ' The grid shows the calculated copy: under mono the first row of the view it showed stays in
+        ' an edit that is never drawn again.
+        Enlaza_grid(grdCli, davCli)
         ImprimirToolStripButton.Enabled = True
         Cursor.Current = Cursors.Default
     End Sub
