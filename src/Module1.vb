@@ -116,11 +116,11 @@ Module Module1
     End Sub
 
     ''' <summary>
-    ''' Binds a read-only grid to dav, or only unbinds it when dav is Nothing. Under mono a DataGrid
-    ''' keeps the row numbers it selected and the rows it drew from the list it showed before, and
-    ''' edits an empty list as if it had a new-row line: so its selection is cleared while it still
-    ''' matches that list, a view's filter is changed while no grid shows it, and no new row is
-    ''' allowed.
+    ''' Binds a grid to dav, or only unbinds it when dav is Nothing. Under mono a DataGrid keeps the
+    ''' row numbers it selected and the rows it drew from the list it showed before, and on an empty
+    ''' list its CurrentRowIndex is 0, not -1, and it edits a row it doesn't have when it takes the
+    ''' focus: so its selection is cleared while it still matches that list, a view's filter is
+    ''' changed while no grid shows it, and a grid with no rows is disabled.
     ''' </summary>
     Sub Enlaza_grid(ByVal grd As DataGrid, ByVal dav As DataView)
         If grd.DataSource IsNot Nothing Then
@@ -130,8 +130,8 @@ Module Module1
             grd.DataSource = Nothing
         End If
         If dav Is Nothing Then Exit Sub
-        dav.AllowNew = False
         grd.DataSource = dav
+        grd.Enabled = dav.Count > 0
     End Sub
 
     ''' <summary>

@@ -677,9 +677,7 @@ Public Class frmRec_AltaPuntos
         End Try
 
         ''Ordena el dataview	
-        ' A second key leaves the view with no single sort column, which mono's DataGrid would look
-        ' for among its own on a header click; aOrd is not one of them.
-        davCdx.Sort = "aOrd, aCve"
+        davCdx.Sort = "aOrd"
         lblReg.Text = davCdx.Count.ToString
     End Sub
     Private Sub Calcular_Totales()
@@ -764,11 +762,12 @@ Public Class frmRec_AltaPuntos
             lblPunUti.Text = Format(decTotAbo, "##0").ToString
             lblSaldo.Text = Format(decSal, "##0").ToString
 
-            ' ToTable copies the rows in the view's current "aOrd" order, so row i of the new
-            ' davCdx is row i shown by the grid while the grid keeps that order. The double-click
-            ' handler reads rows by the grid's index from this copy.
+            ' ToTable copies the rows in the view's current "aOrd" order. The grid shows the copy,
+            ' so the double-click handler, which reads rows by the grid's index from it, reads the
+            ' row clicked after a click on a column header has sorted it too.
             datTabla = davCdx.ToTable
             davCdx = New DataView(datTabla)
+            Enlaza_grid(grdCdx, davCdx)
 
             Try
                 grdCdx.CurrentRowIndex = davCdx.Count - 1

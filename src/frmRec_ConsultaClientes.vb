@@ -362,9 +362,7 @@ Public Class frmRec_ConsultaClientes
             cnnBDVIP.Dispose()
         End Try
         ' Sorts by aOrd; this runs even when loading failed.
-        ' A second key leaves the view with no single sort column, which mono's DataGrid would look
-        ' for among its own on a header click; aOrd is not one of them.
-        davCli.Sort = "aOrd, aCve"                        'Ordena grid por nombre
+        davCli.Sort = "aOrd"                        'Ordena grid por nombre
         lblTotal.Text = davCli.Count.ToString 'Total de registros del dataview
     End Sub
 
@@ -463,8 +461,10 @@ Public Class frmRec_ConsultaClientes
         'reasignar dataview después de hacer cambios
         datTabla = davCli.ToTable
         ' ToTable copied the rows, with the derived columns, in the view's aOrd order. The new
-        ' view has no Sort, so it keeps that order. From here on davCli no longer views datCli.
+        ' view has no Sort, so it keeps that order. From here on davCli no longer views datCli,
+        ' and the grid shows it, so a row clicked after a header click has sorted it is read.
         davCli = New DataView(datTabla)
+        Enlaza_grid(grdCli, davCli)
 
     End Sub
 

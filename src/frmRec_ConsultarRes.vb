@@ -474,10 +474,11 @@ siguiente_a3:
         cnnBDSum.Dispose()
 
         ' ToTable copies the view's rows, in aOrd order, into a new table. The new view has no
-        ' sort or filter. The grid is not rebound here; Procesa_grid and chkZro_CheckedChanged
-        ' bind it to davCli.
+        ' sort or filter. The grid shows it, as Procesa_grid and chkZro_CheckedChanged do: under
+        ' mono the first row of the view it showed is held in an edit whose new values it never draws.
         datTabla = davCli.ToTable
         davCli = New DataView(datTabla)
+        Enlaza_grid(grdCli, davCli)
     End Sub
     Private Sub Inicializar_Campos()
         ' Printing stays disabled until Calcular has filled the points columns.
@@ -683,9 +684,6 @@ siguiente_a3:
         ' showing before.
         Call Exhibe_grid()
         Call Cargar_Grid()
-        ' The grid shows the calculated copy: under mono the first row of the view it showed stays in
-        ' an edit that is never drawn again.
-        Enlaza_grid(grdCli, davCli)
         ImprimirToolStripButton.Enabled = True
         Cursor.Current = Cursors.Default
     End Sub

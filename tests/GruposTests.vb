@@ -52,4 +52,14 @@ Public Class GruposTests
         Clic(frm.InsertarToolStripButton)
         Assert.AreEqual("032", modClaveGrupo)
     End Sub
+
+    <Test>
+    Public Sub Consulta_sin_grupos_abre_y_el_grid_vacio_no_falla_al_tomar_el_foco()
+        Escalar("DELETE FROM VipGpo")
+        Dim frm = Abrir(Of frmRec_ConsultaGrupos)()
+        frm.grdGrupo.Focus()
+        Application.DoEvents()
+        Assert.AreEqual("0", frm.lblReg.Text)
+        frm.Close()
+    End Sub
 End Class
