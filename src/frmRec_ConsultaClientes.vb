@@ -461,8 +461,9 @@ Public Class frmRec_ConsultaClientes
         'reasignar dataview después de hacer cambios
         datTabla = davCli.ToTable
         ' ToTable copied the rows, with the derived columns, in the view's aOrd order. The new
-        ' view has no Sort, so it keeps that order. From here on davCli no longer views datCli,
-        ' and the grid shows it, so a row clicked after a header click has sorted it is read.
+        ' view has no Sort, so it keeps that order. From here on davCli no longer views datCli.
+        ' The grid shows it, so after a header click has sorted it Asigna_campos still reads the
+        ' row clicked.
         davCli = New DataView(datTabla)
         Enlaza_grid(grdCli, davCli)
 

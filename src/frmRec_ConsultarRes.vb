@@ -474,8 +474,9 @@ siguiente_a3:
         cnnBDSum.Dispose()
 
         ' ToTable copies the view's rows, in aOrd order, into a new table. The new view has no
-        ' sort or filter. The grid shows it, as Procesa_grid and chkZro_CheckedChanged do: under
-        ' mono the first row of the view it showed is held in an edit whose new values it never draws.
+        ' sort or filter. The grid shows it, as after Procesa_grid and chkZro_CheckedChanged: under
+        ' mono the current row of the view it showed is held in an edit, and the values written to
+        ' it above are never drawn.
         datTabla = davCli.ToTable
         davCli = New DataView(datTabla)
         Enlaza_grid(grdCli, davCli)
