@@ -66,4 +66,14 @@ Public Class PuntosTests
         Assert.AreEqual(0, Escalar("SELECT COUNT(*) FROM VipCdx WHERE VipCdx_Cve = '3000000000000002'"))
         frm.Close()
     End Sub
+
+    <Test>
+    Public Sub La_pantalla_mas_ancha_cabe_con_sus_textos()
+        Dim frm = Abrir(Of frmRec_AltaPuntos)()
+        Assert.IsTrue(Screen.PrimaryScreen.WorkingArea.Contains(frm.Bounds), frm.Bounds.ToString)
+        For Each lbl In Todos(frm).OfType(Of Label).Where(Function(l) Not l.AutoSize AndAlso l.Text <> "")
+            Assert.LessOrEqual(TextRenderer.MeasureText(lbl.Text, lbl.Font).Width, lbl.Width, lbl.Name)
+        Next
+        frm.Close()
+    End Sub
 End Class
