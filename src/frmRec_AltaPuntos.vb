@@ -432,15 +432,20 @@ Public Class frmRec_AltaPuntos
                 txtFol.Text = ""
             End Try
 
+            ' decCar and decAbo carry the movement's points into the security log of a delete.
             Try
-                txtPun.Text = Format(CDec(davCdx.Item(intI)("aCar")), "##0").ToString
+                decCar = CDec(davCdx.Item(intI)("aCar"))
+                txtPun.Text = Format(decCar, "##0").ToString
             Catch exc As Exception
+                decCar = 0
                 txtPun.Text = "0"
             End Try
 
             Try
-                txtPunUti.Text = Format(CDec(davCdx.Item(intI)("aAbo")), "##0").ToString
+                decAbo = CDec(davCdx.Item(intI)("aAbo"))
+                txtPunUti.Text = Format(decAbo, "##0").ToString
             Catch exc As Exception
+                decAbo = 0
                 txtPunUti.Text = "0"
             End Try
             Try

@@ -687,10 +687,7 @@ Public Class frmRec_ConsultaClientes
 
     Private Sub Crear_ArchivoISO()
         'Creación de archivo ISO
-        strArch = Mid(CurDir(), 1, 2) & "\SierraDocs\RecompensasISO\Recompensas_" & davCli.Count.ToString & ".iso"
-
-        ' The path takes the drive from the current directory, e.g. "C:" and 250 clients give
-        ' C:\SierraDocs\RecompensasISO\Recompensas_250.iso. Any earlier file of that name is
+        ' strArch is the name that the confirmation gave. Any earlier file of that name is
         ' deleted first, and a missing file is ignored.
         Try
             'Elimina archivo ISO anterior
@@ -914,6 +911,9 @@ Public Class frmRec_ConsultaClientes
             MessageBox.Show("No hay clientes seleccionados...", "No autorizado..", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
+        ' The path takes the drive from the current directory, e.g. "C:" and 250 clients give
+        ' C:\SierraDocs\RecompensasISO\Recompensas_250.iso.
+        strArch = Mid(CurDir(), 1, 2) & "\SierraDocs\RecompensasISO\Recompensas_" & davCli.Count.ToString & ".iso"
         Respuesta = MessageBox.Show("Desea crear archivoISO " & strArch & " de " & davCli.Count.ToString & " clientes ?" & Chr(13) & Chr(13) & "Confirmar...", "Crear archivo ISO...", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2)
         If Respuesta = MsgBoxResult.Yes Then
             Crear_ArchivoISO()

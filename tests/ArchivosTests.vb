@@ -13,6 +13,7 @@ Public Class ArchivosTests
         Dim frm = Abrir(Of frmRec_ConsultaClientes)()
         frm.ctxtClaveGrupo.Text = "091"
         Clic(frm.CreaeToolStripButton, DialogResult.Yes)
+        StringAssert.Contains("Recompensas_2.iso", Mensajes.First)
         Dim strLineas As String() = IO.File.ReadAllLines("/t/SierraDocs/RecompensasISO/Recompensas_2.iso")
         Assert.AreEqual({"[SETUP]", "CARDTYPE =0"}, strLineas.Take(2))
         Assert.AreEqual("[DATA]", strLineas(15))

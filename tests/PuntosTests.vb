@@ -48,6 +48,7 @@ Public Class PuntosTests
         Assert.AreEqual("200 0 200", Totales(frm))
         Assert.AreEqual(1, Escalar("SELECT COUNT(*) FROM VipCdx WHERE VipCdx_Cve = '3000000000000001'"))
         StringAssert.StartsWith("B Baja: Puntos, Cliente:", UltimaSeguridad())
+        StringAssert.EndsWith("Puntos obtenidos:0  Puntos utilizados:40", UltimaSeguridad())
         frm.Close()
     End Sub
 
