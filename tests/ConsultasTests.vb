@@ -55,6 +55,14 @@ Public Class ConsultasTests
     End Sub
 
     <Test>
+    Public Sub La_caja_de_edad_escribe_su_numero_fuera_de_sus_botones()
+        Dim frm = Abrir(Of frmRec_ConsultaClientes)()
+        Dim txt As Control = frm.nupMin.Controls.OfType(Of TextBox).First
+        Assert.LessOrEqual(txt.Right, frm.nupMin.Controls.Cast(Of Control).First(Function(c) c IsNot txt).Left)
+        frm.Close()
+    End Sub
+
+    <Test>
     Public Sub Calcular_resume_los_puntos_y_se_ocultan_los_saldos_en_cero()
         Dim frm = Abrir(Of frmRec_ConsultarRes)()
         frm.ctxtClaveGrupo.Text = "061"
