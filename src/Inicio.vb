@@ -16,6 +16,8 @@ Module Inicio
         modSvrSql = cfg("SvrSql")
         modstrBDVIP = cfg("BDVIP")
         modstrBDSEG = cfg("BDSEG")
+        modSa = cfg("UsuSql")
+        modPswSqlNew = cfg("PswSql")
         modstrcnnBDVIP = "Data Source=" & modSvrSql & ";Initial Catalog=" & modstrBDVIP & ";User ID=" & modSa & ";Password=" & modPswSqlNew
         modstrCnnBDSEG = "Data Source=" & modSvrSql & ";Initial Catalog=" & modstrBDSEG & ";User ID=" & modSa & ";Password=" & modPswSqlNew
         modNombreEmpresa = cfg("NombreEmpresa")

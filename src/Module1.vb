@@ -97,7 +97,7 @@ Module Module1
     Public mCnxPdv As String, mCnxOpe As String, mCnxCxp As String, mCnxCnt As String, mCnxDot As String
     Public mNomSvr As String, mTipCnx As String
     Public mVecCnx As String, mVecLic As String, mCnxCer As String, mCnxVip As String
-    Public modPswSqlNew As String = "<sql-password>", modSa As String = "sa"
+    Public modPswSqlNew As String, modSa As String
 
     Public claRegSeg As New claseRegistraSeguridad
     Public intLongReg As Integer = 1024 'longitud del registro de seguridad

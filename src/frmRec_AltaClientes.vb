@@ -274,7 +274,7 @@ Public Class frmRec_AltaClientes
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try
@@ -297,7 +297,7 @@ Public Class frmRec_AltaClientes
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
         End Try
     End Sub
 
@@ -349,6 +349,7 @@ Public Class frmRec_AltaClientes
                 dapCli.UpdateCommand = New SqlCommand(strCli, cnnBDCli)
                 strDatos = strCli
                 Actualiza_datos()
+                If bolError Then Exit Try
                 modClaveVip = txtClaveVip.Text
                 strTipo = "M"
                 strActividad = "Modificación: Cliente, " & txtClaveVip.Text & ", " & ctxtNombre.Text
@@ -375,6 +376,7 @@ Public Class frmRec_AltaClientes
                 dapCli.InsertCommand = New SqlCommand(strCli, cnnBDCli)
                 strDatos = strCli
                 Actualiza_datos()
+                If bolError Then Exit Try
                 strTipo = "A"
                 strActividad = "Alta: Cliente, " & txtClaveVip.Text & ", " & ctxtNombre.Text
                 Registra_seguridad()
@@ -468,6 +470,7 @@ Public Class frmRec_AltaClientes
                     dapCli.DeleteCommand = New SqlCommand(strCli, cnnBDCli)
                     strDatos = strCli
                     Actualiza_datos()
+                    If bolError Then Exit Try
                     dapCli.Dispose()
                     strTipo = "B"
                     strActividad = "Baja: Cliente, " & txtClaveVip.Text & ", " & ctxtNombre.Text
@@ -490,6 +493,7 @@ Public Class frmRec_AltaClientes
     End Sub
 
     Private Sub Proceso_claveCliente()
+        bolOk = False
         If Not Valida_Vip() Then
             Exit Sub
         End If
@@ -533,6 +537,7 @@ Public Class frmRec_AltaClientes
             Exit Sub
         Else
             Me.txtClaveVip.Text = strTarj
+            bolOk = True
         End If
         ActivarInactivar_Campos(True)
         Leer_Cliente()
@@ -540,6 +545,7 @@ Public Class frmRec_AltaClientes
     End Sub
 
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDCli.ConnectionString = modstrcnnBDVIP
             cnnBDCli.Open()
@@ -547,6 +553,7 @@ Public Class frmRec_AltaClientes
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             cmdDatos.Dispose()
             cnnBDCli.Close()
@@ -555,11 +562,13 @@ Public Class frmRec_AltaClientes
     End Sub
 
     Private Sub Actualiza_datos2()
+        bolError = False
         Try
             cmdDatos = New SqlCommand(strDatos, cnnBDCli)
             cmdDatos.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Error al actualizar datos:" & Err.Number & " " & Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             cmdDatos.Dispose()
         End Try
@@ -680,10 +689,11 @@ Public Class frmRec_AltaClientes
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message.ToString)
+            bolExiste = True
         Finally
             cmdCdx.Dispose()
             dapCdx.Dispose()
-            darCdx.Close()
+            If Not darCdx Is Nothing Then darCdx.Close()
             cnnBDCdx.Close()
             cnnBDCdx.Dispose()
         End Try
@@ -793,7 +803,7 @@ Public Class frmRec_AltaClientes
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If Not darGpo Is Nothing Then darGpo.Close()
             cnnBDGpo.Close()
             cnnBDGpo.Dispose()
         End Try
@@ -963,6 +973,7 @@ Public Class frmRec_AltaClientes
             dapCli.InsertCommand = New SqlCommand(strCli, cnnBDCli)
             strDatos = strCli
             Actualiza_datos2()
+            If bolError Then Continue While
             intAlt = intAlt + 1
             If decImp1 > 0 Then
                 strCdx = "INSERT INTO VipCdx VALUES (" & PreparaStr(strNumTar) & "," & _
@@ -1129,6 +1140,8 @@ Public Class frmRec_AltaClientes
                     Catch ex As Exception
                     End Try
                 End If
+                objMMD.Dispose()
+                clienteSMTP.Dispose()
             Catch ex As Exception
             End Try
         Catch ex As Exception
@@ -1348,6 +1361,11 @@ Public Class frmRec_AltaClientes
                     Crear_QrImage(strCodBar)
                     Enviar_Email()
                     My.Forms.frmRec_Enviando.Hide()
+                    If Not bolInter Then
+                        Beep()
+                        MessageBox.Show("No se envió el correo electrónico a " & mEmail, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Exit Sub
+                    End If
                     strTipo = "A"
                     Try
                         strEmail = Me.ctxtEmail.Text.Trim

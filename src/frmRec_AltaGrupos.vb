@@ -136,6 +136,7 @@ Public Class frmRec_AltaGrupos
                 dapGpo.UpdateCommand = New SqlCommand(strGpo, cnnBDGpo)
                 strDatos = strGpo
                 Actualiza_datos(New SqlParameter("@Des", PreparaStr(Me.cstrGrupo.Text)), New SqlParameter("@Cve", PreparaStr(Me.txtClaveGrupo.Text)))
+                If bolError Then Exit Try
                 modClaveGrupo = Me.txtClaveGrupo.Text
                 strTipo = "M"
                 strActividad = "Modificación: Grupo, " & Me.txtClaveGrupo.Text & ", " & Me.cstrGrupo.Text
@@ -154,6 +155,7 @@ Public Class frmRec_AltaGrupos
                 dapGpo.InsertCommand = New SqlCommand(strGpo, cnnBDGpo)
                 strDatos = strGpo
                 Actualiza_datos(New SqlParameter("@Cve", PreparaStr(Me.txtClaveGrupo.Text)), New SqlParameter("@Des", PreparaStr(Me.cstrGrupo.Text)))
+                If bolError Then Exit Try
                 modClaveGrupo = Me.txtClaveGrupo.Text
                 strTipo = "A"
                 strActividad = "Alta: Grupo, " & Me.txtClaveGrupo.Text & ", " & Me.cstrGrupo.Text
@@ -188,6 +190,7 @@ Public Class frmRec_AltaGrupos
                 dapGpo.DeleteCommand = New SqlCommand(strGpo, cnnBDGpo)
                 strDatos = strGpo
                 Actualiza_datos(New SqlParameter("@Cve", PreparaStr(Me.txtClaveGrupo.Text)))
+                If bolError Then Exit Try
                 strTipo = "B"
                 strActividad = "Baja: Grupo, " & Me.txtClaveGrupo.Text & ", " & Me.cstrGrupo.Text
                 Registra_seguridad()
@@ -240,17 +243,18 @@ Public Class frmRec_AltaGrupos
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If Not darGpo Is Nothing Then darGpo.Close()
             cnnBDGpo.Close()
             cnnBDGpo.Dispose()
         End Try
     End Sub
 
     ''' <summary>
-    ''' Errors are shown here and not rethrown. The caller goes on to its security-log step either
-    ''' way.
+    ''' Errors are shown here and not rethrown. bolError tells the caller whether to go on to
+    ''' its security-log step.
     ''' </summary>
     Private Sub Actualiza_datos(ByVal ParamArray parametros() As SqlParameter)
+        bolError = False
         Try
             ' The Finally blocks dispose the shared connection, which clears its connection
             ' string. Each method must set the string again before Open.
@@ -261,6 +265,7 @@ Public Class frmRec_AltaGrupos
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bolError = True
         Finally
             cmdDatos.Dispose()
             cnnBDGpo.Close()
@@ -342,9 +347,8 @@ Public Class frmRec_AltaGrupos
     End Function
 
     Private Function ValidaCampos() As Boolean
-        ' The untrimmed text is checked, so a name of only spaces passes here and PreparaStr then
-        ' sends it as DBNull.
-        If Me.cstrGrupo.Text = "" Then
+        ' The trimmed text is checked, so a name of only spaces is refused here too.
+        If Me.cstrGrupo.Text.Trim = "" Then
             Beep()
             ErrorProv.SetError(cstrGrupo, MsgErr(0))
             Return False
@@ -398,8 +402,8 @@ Public Class frmRec_AltaGrupos
     End Sub
 
     ''' <summary>
-    ''' Any client row with this group code sets bolExiste. CortarToolStripButton_Click then refuses
-    ''' the deletion.
+    ''' Any client row with this group code, or a failed query, sets bolExiste.
+    ''' CortarToolStripButton_Click then refuses the deletion.
     ''' </summary>
     Private Sub Leer_Cli()
         bolExiste = False
@@ -416,10 +420,11 @@ Public Class frmRec_AltaGrupos
             End If
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
+            bolExiste = True
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDCli.Close()
             cnnBDCli.Dispose()
         End Try

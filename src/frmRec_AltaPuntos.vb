@@ -104,7 +104,7 @@ Public Class frmRec_AltaPuntos
     Dim bolExisteGpo As Boolean
     Dim bolExisteCli As Boolean
     Dim bolExisteMov As Boolean
-    Dim bolOk As Boolean
+    Dim bolOk, bolError As Boolean
     Dim decCar As Decimal
     Dim decAbo As Decimal
     Dim decTotCar As Decimal
@@ -534,9 +534,10 @@ Public Class frmRec_AltaPuntos
 
                 dapCdx.UpdateCommand = New SqlClient.SqlCommand(strCdx, cnnBDVip)
                 strDatos = strCdx
-                ' Actualiza_datos shows its own errors and does not rethrow, so the audit entry
-                ' below is written whether or not the statement succeeded.
+                ' Actualiza_datos shows its own errors and does not rethrow; a failed statement
+                ' skips the audit entry below.
                 Actualiza_datos()
+                If bolError Then Exit Try
                 Asignar_Mensaje()
                 ' strTipo and strActividad are declared outside this form and read by
                 ' Registra_seguridad: "A" for insert, "M" for update, "B" for delete.
@@ -557,6 +558,7 @@ Public Class frmRec_AltaPuntos
                 dapCdx.InsertCommand = New SqlClient.SqlCommand(strCdx, cnnBDVip)
                 strDatos = strCdx
                 Actualiza_datos()
+                If bolError Then Exit Try
                 dapCdx.Dispose()
                 Asignar_Mensaje()
                 strTipo = "A"
@@ -583,6 +585,7 @@ Public Class frmRec_AltaPuntos
             dapCdx.DeleteCommand = New SqlClient.SqlCommand(strCdx, cnnBDVip)
             strDatos = strCdx
             Actualiza_datos()
+            If bolError Then Exit Try
             dapCdx.Dispose()
             Asignar_Mensaje()
             strTipo = "B"
@@ -699,11 +702,11 @@ Public Class frmRec_AltaPuntos
                 End Try
 
                 Try
-                    ' DateDiff by year counts year boundaries crossed, not full years, so a
-                    ' customer born late in a year already shows one year more from 1 January. A
-                    ' missing birth date falls back to today, giving age 0 and today's day and
-                    ' month.
+                    ' DateDiff by year counts year boundaries crossed, not full years, so a year
+                    ' is taken off while this year's birthday is still to come. A missing birth
+                    ' date falls back to today, giving age 0 and today's day and month.
                     intEdad = DateDiff(DateInterval.Year, datFecNac, Today().Date)
+                    If datFecNac.AddYears(intEdad) > Today().Date Then intEdad -= 1
                 Catch exc As Exception
                     intEdad = 0
                 End Try
@@ -931,12 +934,13 @@ Public Class frmRec_AltaPuntos
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
-            darCli.Close()
+            If Not darCli Is Nothing Then darCli.Close()
             cnnBDVip.Close()
             cnnBDVip.Dispose()
         End Try
     End Sub
     Private Sub Actualiza_datos()
+        bolError = False
         Try
             cnnBDVip.ConnectionString = modstrcnnBDVIP
             cnnBDVip.Open()
@@ -944,6 +948,7 @@ Public Class frmRec_AltaPuntos
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
             MessageBox.Show(exc.Message.ToString)
+            bolError = True
         Finally
             cmdDatos.Dispose()
             cnnBDVip.Close()
@@ -951,6 +956,7 @@ Public Class frmRec_AltaPuntos
         End Try
     End Sub
     Private Sub Proceso_claveCliente()
+        bolOk = False
         If Valida_Vip() = False Then
             Exit Sub
         End If
@@ -1015,6 +1021,7 @@ Public Class frmRec_AltaPuntos
         ' The cleaned key is written back so strCve, the client lookup and the grid query all use
         ' the digits only.
         txtCve.Text = strTarj
+        bolOk = True
 
         ActivarInactivar_Campos(True)
         Leer_Cliente()

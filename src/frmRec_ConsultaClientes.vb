@@ -192,7 +192,12 @@ Public Class frmRec_ConsultaClientes
         Asigna_Filtros()
         Asigna_strFiltro()
         If datCli.Rows.Count <> 0 Then
-            davCli.RowFilter = strFiltro
+            Try
+                ' A filter that fails to evaluate, such as typed letters for a day or a * inside
+                ' the name, leaves the rows of the last filter that did.
+                davCli.RowFilter = strFiltro
+            Catch exc As Exception
+            End Try
         End If
         'Total de registros del dataview
         If datCli.Rows.Count <> 0 Then
@@ -513,7 +518,7 @@ Public Class frmRec_ConsultaClientes
         Catch exc As Exception
 
         Finally
-            cmdVip.Dispose()
+            If Not cmdVip Is Nothing Then cmdVip.Dispose()
 
             cnnBDVIPFec.Close()
             cnnBDVIPFec.Dispose()
@@ -570,7 +575,7 @@ Public Class frmRec_ConsultaClientes
 
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If Not darGpo Is Nothing Then darGpo.Close()
             cnnBDVIP.Close()
             cnnBDVIP.Dispose()
         End Try
@@ -642,19 +647,19 @@ Public Class frmRec_ConsultaClientes
                     End Try
 
                     If mEmail <> "" Then
-                        message = New MailMessage()
-                        With message
-
-                            .From = New MailAddress(mDeEmi)
-                            .To.Add(mEmail)
-                            .Subject = txtAsunto.Text
-                            .Body = txtMensaje.Text
-                        End With
-                        bolEmail = True
-
                         Try
-                            ' A failed send is swallowed. intK counts only successful sends, and
-                            ' the caller reports it against the view count.
+                            message = New MailMessage()
+                            With message
+
+                                .From = New MailAddress(mDeEmi)
+                                .To.Add(mEmail)
+                                .Subject = txtAsunto.Text
+                                .Body = txtMensaje.Text
+                            End With
+                            bolEmail = True
+
+                            ' A malformed address or a failed send is swallowed. intK counts only
+                            ' successful sends, and the caller reports it against the view count.
                             client.Send(message)
                             bolInter = True
                             message.Attachments.Dispose()
@@ -665,6 +670,7 @@ Public Class frmRec_ConsultaClientes
                         End Try
                     End If
                 Next
+                client.Dispose()
 
             Catch ex2 As Exception
             End Try
@@ -699,7 +705,7 @@ Public Class frmRec_ConsultaClientes
             ' File number 1 is shared with Registra_Linea and the FileClose below.
             FileOpen(1, strArch, OpenMode.Output)
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -893,14 +899,14 @@ Public Class frmRec_ConsultaClientes
 
             Cursor.Current = Cursors.Default            'Regresa a cursor de "Flecha..."
 
-            ' Logged only after the report dialog closes. Any exception earlier skips the log
-            ' silently.
+            ' Logged only after the report dialog closes. Any exception earlier is shown and skips
+            ' the log.
             strTipo = "R"
             strActividad = "Reporte: Catálogo de clientes"
             Registra_seguridad()
 
         Catch exImp As Exception
-
+            MessageBox.Show(exImp.Message.ToString)
         End Try
     End Sub
 
@@ -916,7 +922,12 @@ Public Class frmRec_ConsultaClientes
         strArch = Mid(CurDir(), 1, 2) & "\SierraDocs\RecompensasISO\Recompensas_" & davCli.Count.ToString & ".iso"
         Respuesta = MessageBox.Show("Desea crear archivoISO " & strArch & " de " & davCli.Count.ToString & " clientes ?" & Chr(13) & Chr(13) & "Confirmar...", "Crear archivo ISO...", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2)
         If Respuesta = MsgBoxResult.Yes Then
-            Crear_ArchivoISO()
+            Try
+                Crear_ArchivoISO()
+            Catch ex As Exception
+                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End Try
             Beep()
             MessageBox.Show("Archivo " & strArch & " creado...", "Fin de proceso...", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If

@@ -155,7 +155,12 @@ Public Class frmRec_ConsultarRes
         ' Row count is used as a Boolean, so an empty table leaves RowFilter alone and clears the
         ' total.
         If datCli.Rows.Count Then
-            davCli.RowFilter = strFiltro
+            Try
+                ' A filter that fails to evaluate, such as typed letters for a day or a * inside
+                ' the name, leaves the rows of the last filter that did.
+                davCli.RowFilter = strFiltro
+            Catch ex As Exception
+            End Try
         End If
         If datCli.Rows.Count Then
             Try
@@ -361,10 +366,11 @@ Public Class frmRec_ConsultarRes
                 datFecNac = Today.Date
             End Try
             Try
-                ' DateDiff by Year counts calendar-year boundaries, not birthdays. Someone born 31
-                ' Dec 2000 is 1 on 1 Jan 2001. A missing birth date falls back to today, giving
-                ' age 0 and today's day and month below.
+                ' DateDiff by Year counts calendar-year boundaries, so a year is taken off while
+                ' this year's birthday is still to come. A missing birth date falls back to today,
+                ' giving age 0 and today's day and month below.
                 intEdad = DateDiff(DateInterval.Year, datFecNac, Today.Date)
+                If datFecNac.AddYears(intEdad) > Today.Date Then intEdad -= 1
             Catch ex As Exception
                 intEdad = 0
             End Try
@@ -520,7 +526,7 @@ siguiente_a3:
         Catch ex As Exception
 
         Finally
-            cmdVip.Dispose()
+            If Not cmdVip Is Nothing Then cmdVip.Dispose()
             cnnBDVIPFec.Close()
             cnnBDVIPFec.Dispose()
         End Try
@@ -584,7 +590,7 @@ siguiente_a3:
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
-            darGpo.Close()
+            If Not darGpo Is Nothing Then darGpo.Close()
             cnnBDVIP.Close()
             cnnBDVIP.Dispose()
         End Try
