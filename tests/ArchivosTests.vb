@@ -18,6 +18,15 @@ Public Class ArchivosTests
         Assert.AreEqual({"[SETUP]", "CARDTYPE =0"}, strLineas.Take(2))
         Assert.AreEqual("[DATA]", strLineas(15))
         Assert.AreEqual({Chr(1), Chr(2) & "9100000000000011", Chr(3) & "No data", "", "", Chr(1), Chr(2) & "9100000000000012", Chr(3) & "No data", "", ""}, strLineas.Skip(18))
+
+        IO.Directory.Move("/t/SierraDocs/RecompensasISO", "/t/SierraDocs/RecompensasISO.aparte")
+        Try
+            Clic(frm.CreaeToolStripButton, DialogResult.Yes)
+        Finally
+            IO.Directory.Move("/t/SierraDocs/RecompensasISO.aparte", "/t/SierraDocs/RecompensasISO")
+        End Try
+        Assert.AreEqual(2, Mensajes.Count)
+        Assert.IsFalse(Mensajes.Last.Contains("creado"), Mensajes.Last)
         frm.Close()
     End Sub
 

@@ -19,6 +19,7 @@ Public Class ConsultasTests
         Cliente("5100000000000002", "ZOE", "051", "0", "0", Format(Today.AddYears(-16), "yyyyMMdd"), "20240601")
         Cliente("6100000000000001", "YOLANDA", "061", "1", "0", "19800101", "20220101")
         Cliente("6100000000000002", "YAEL", "061", "0", "0", "19800101", "20220101")
+        Cliente("6100000000000003", "YARA", "061", "0", "0", Format(Today.AddYears(-30).AddDays(1), "yyyyMMdd"), "20220101")
         Escalar("DELETE FROM VipCdx WHERE VipCdx_Cve LIKE '61%'")
         Escalar("INSERT INTO VipCdx VALUES ('6100000000000001', '20240131', '001', '', '', '', '100', '0', '1')")
         Escalar("INSERT INTO VipCdx VALUES ('6100000000000001', '20240201', '001', '', '', '', '50', '0', '1')")
@@ -32,7 +33,12 @@ Public Class ConsultasTests
         Assert.AreEqual("01 02", Tarjetas(frm.grdCli))
         frm.txtNombre.Text = "ZA"
         Assert.AreEqual("01", Tarjetas(frm.grdCli))
+        frm.txtNombre.Text = "Z*A"
+        Assert.AreEqual("01", Tarjetas(frm.grdCli))
         frm.txtNombre.Text = ""
+        frm.cmbDia.Text = "ab"
+        Assert.AreEqual("01 02", Tarjetas(frm.grdCli))
+        frm.cmbDia.SelectedIndex = 0
         For Each cmb As ComboBox In {frm.cmbSexo, frm.cmbEdoCivil}
             cmb.SelectedIndex = 2
             Assert.AreEqual("01", Tarjetas(frm.grdCli), cmb.Name)
@@ -71,6 +77,7 @@ Public Class ConsultasTests
         Dim filCon = dicFilas("6100000000000001"), filSin = dicFilas("6100000000000002")
         Assert.AreEqual({2, 150, 1, 30, 120}, {filCon("aNcar"), filCon("aCar"), filCon("aNabo"), filCon("aAbo"), filCon("aSal")}.Select(Function(o) CInt(o)).ToArray)
         Assert.AreEqual({0, 0, 0, 0, 0}, {filSin("aNcar"), filSin("aCar"), filSin("aNabo"), filSin("aAbo"), filSin("aSal")}.Select(Function(o) CInt(o)).ToArray)
+        Assert.AreEqual(29, dicFilas("6100000000000003")("aEdad"))
         frm.chkZro.Checked = True
         Dim lstVisibles = CType(frm.grdCli.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("aCve").ToString).ToList
         CollectionAssert.Contains(lstVisibles, "6100000000000001")

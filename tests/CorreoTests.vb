@@ -35,6 +35,23 @@ Public Class CorreoTests
         frm.Close()
     End Sub
 
+    <Test>
+    Public Sub Un_envio_fallido_se_avisa_y_no_se_anota()
+        Dim strPto As String = mPtoSmtp
+        Dim frm = Cliente("8000000000000003", "marta@correo.example")
+        Dim strAntes As String = UltimaSeguridad()
+        mPtoSmtp = "1"
+        Try
+            Clic(frm.EnviarToolStripButton)
+        Finally
+            mPtoSmtp = strPto
+        End Try
+        Assert.AreEqual("No se envió el correo electrónico a marta@correo.example", Mensajes.Single)
+        Assert.AreEqual(strAntes, UltimaSeguridad())
+        Assert.AreEqual("8000000000000003", frm.txtClaveVip.Text)
+        frm.Close()
+    End Sub
+
     <TestCase("", "Debe indicar un correo electrónico")>
     <TestCase("marta.correo.example", "Correo electrónico inválido")>
     Public Sub Correo_ausente_o_sin_arroba_rechazado(ByVal strEma As String, ByVal strError As String)
@@ -54,13 +71,15 @@ Public Class CorreoTests
             Escalar("DELETE FROM VipCli WHERE VipCli_Cve = '" & strFila.Substring(0, 16) & "'")
             Escalar("INSERT INTO VipCli (VipCli_Cve, VipCli_Gpo, VipCli_Nom, VipCli_FecAlt, VipCli_Ema) VALUES ('" & strFila.Substring(0, 16) & "', '081', 'BOLETIN', '20230101', '" & strFila.Substring(20) & "')")
         Next
+        Escalar("DELETE FROM VipCli WHERE VipCli_Cve = '8100000000000004'")
+        Escalar("INSERT INTO VipCli (VipCli_Cve, VipCli_Gpo, VipCli_Nom, VipCli_FecAlt, VipCli_Ema) VALUES ('8100000000000004', '081', 'ALBA', '20230101', 'alba en correo')")
         Dim intAntes As Integer = Cuantos()
         Dim frm = Abrir(Of frmRec_ConsultaClientes)()
         frm.ctxtClaveGrupo.Text = "081"
         frm.txtAsunto.Text = "Promoción"
         frm.txtMensaje.Text = "Doble de puntos"
         Clic(frm.EnviarToolStripButton, DialogResult.Yes)
-        Assert.AreEqual("Fueron enviados 2 de 3 correos electrónicos", Mensajes.Last)
+        Assert.AreEqual("Fueron enviados 2 de 4 correos electrónicos", Mensajes.Last)
         Dim lstLlegados = Llegados(intAntes)
         Assert.AreEqual(2, lstLlegados.Count)
         Assert.IsTrue(lstLlegados.All(Function(m) m.Contains("Doble de puntos")))

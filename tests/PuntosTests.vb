@@ -69,6 +69,14 @@ Public Class PuntosTests
     End Sub
 
     <Test>
+    Public Sub Enter_sin_clave_deja_la_clave_abierta()
+        Dim frm = Abrir(Of frmRec_AltaPuntos)()
+        Capturar(frm.txtCve, "")
+        Assert.IsTrue(frm.txtCve.Enabled)
+        frm.Close()
+    End Sub
+
+    <Test>
     Public Sub La_pantalla_mas_ancha_cabe_con_sus_textos()
         Dim frm = Abrir(Of frmRec_AltaPuntos)()
         Assert.IsTrue(Screen.PrimaryScreen.WorkingArea.Contains(frm.Bounds), frm.Bounds.ToString)

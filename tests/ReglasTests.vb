@@ -24,4 +24,31 @@ Public Class ReglasTests
         Assert.AreEqual(4, claLogo.clase_picLogo1c.Width)
         IO.File.Delete(strArchivo)
     End Sub
+
+    ''' <summary>When the server goes away, each screen's first look-up shows its error and the screen goes on.</summary>
+    <Test>
+    Public Sub Sin_servidor_cada_consulta_avisa_y_sigue()
+        Dim frmCli = Abrir(Of frmRec_ConsultaClientes)(), frmRes = Abrir(Of frmRec_ConsultarRes)()
+        Dim frmGpo = Abrir(Of frmRec_AltaGrupos)(), frmPun = Abrir(Of frmRec_AltaPuntos)(), frmAlt = Abrir(Of frmRec_AltaClientes)()
+        Dim strCnn As String = modstrcnnBDVIP
+        modstrcnnBDVIP = "Data Source=127.0.0.1,1;Initial Catalog=BDVIP;User ID=sa;Password=x;Connect Timeout=2"
+        Try
+            For Each txt As TextBox In {frmCli.ctxtClaveGrupo, frmRes.ctxtClaveGrupo}
+                ConRespuestas(Sub() txt.Text = "051")
+                Assert.IsNotEmpty(Mensajes, txt.FindForm.Name)
+            Next
+            For Each txt As TextBox In {frmGpo.txtClaveGrupo, frmPun.txtCve, frmAlt.txtClaveVip}
+                txt.Text = If(txt Is frmGpo.txtClaveGrupo, "51", "1234567890123456")
+                ConRespuestas(Sub() Tecla(txt, Keys.Enter))
+                Assert.IsNotEmpty(Mensajes, txt.FindForm.Name)
+            Next
+            Clic(frmGpo.CortarToolStripButton)
+            StringAssert.StartsWith("No se permite la baja", Mensajes.Last)
+        Finally
+            modstrcnnBDVIP = strCnn
+        End Try
+        For Each frm As Form In {frmCli, frmRes, frmGpo, frmPun, frmAlt}
+            frm.Close()
+        Next
+    End Sub
 End Class
