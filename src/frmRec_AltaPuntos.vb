@@ -706,7 +706,7 @@ Public Class frmRec_AltaPuntos
                     ' is taken off while this year's birthday is still to come. A missing birth
                     ' date falls back to today, giving age 0 and today's day and month.
                     intEdad = DateDiff(DateInterval.Year, datFecNac, Today().Date)
-                    If datFecNac.AddYears(intEdad) > Today().Date Then intEdad -= 1
+                    If datFecNac.Date.AddYears(intEdad) > Today().Date Then intEdad -= 1
                 Catch exc As Exception
                     intEdad = 0
                 End Try
