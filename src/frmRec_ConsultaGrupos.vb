@@ -181,7 +181,7 @@ Public Class frmRec_ConsultaGrupos
             Registra_seguridad()
 
         Catch Err As Exception
-
+            MessageBox.Show(Err.Message.ToString)
         End Try
     End Sub
 #End Region

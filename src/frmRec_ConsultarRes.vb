@@ -682,7 +682,7 @@ siguiente_a3:
             strActividad = "Reporte: Puntos resumen " & modMensaje
             Registra_seguridad()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message.ToString)
         End Try
     End Sub
     Private Sub CalcularToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcularToolStripButton.Click
