@@ -72,19 +72,19 @@ Public Class frmRec_AltaClientes
         strTipoC = " "
         Msg_Error()
         Inicializar_camposTxt()
-        Dim clase_ExhibeLogo1 As New claseResizeForm
-        clase_ExhibeLogo1.ResizeForm(Me, mWidht, mHeight)
+        Dim claResize As New claseResizeForm
+        claResize.ResizeForm(Me, mWidht, mHeight)
         mGrd = grdCli
-        clase_ExhibeLogo1.ResizeGrid()
+        claResize.ResizeGrid()
         Me.CenterToScreen()
-        Dim Enc As New claseLogoSierra
-        Enc.clase_ExhibeLogo()
+        Dim claLogo As New claseLogoSierra
+        claLogo.clase_ExhibeLogo()
         Try
-            Me.PicLogo.Image = Enc.clase_picLogo1c
+            Me.PicLogo.Image = claLogo.clase_picLogo1c
         Catch ex As Exception
         End Try
         Try
-            Me.Icon = Enc.clase_icon
+            Me.Icon = claLogo.clase_icon
         Catch ex As Exception
         End Try
         Me.txtClaveVip.Focus()

@@ -87,7 +87,7 @@ Public Class frmRec_AltaGrupos
     ''' <summary>
     ''' Up or Escape in the name field drops the edit and returns to entering a code.
     ''' </summary>
-    Private Sub cstrNombreGrupo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cstrGrupo.KeyUp
+    Private Sub cstrGrupo_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cstrGrupo.KeyUp
         If e.KeyCode = Keys.Up Or e.KeyCode = Keys.Escape Then
             Inicializar_camposTxt()
             ActivarInactivar_Campos(False)

@@ -133,7 +133,7 @@ Public Class frmRec_AltaPuntos
 
 #End Region
 
-    Private Sub FrmVip_Detalle_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVip_AltaPuntos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ''Variables globales modStrFiltro y modStrSort que se usan en varios forms
         ''para indicar las opciones de filtros y ordenamiento de un browse
         modStrFiltro = ""
@@ -142,33 +142,33 @@ Public Class frmRec_AltaPuntos
         Inicializar_filtros()
 
         'Reajusta tamaño del form de acuerdo a la resolución y ancho/alto definido en el módulo
-        Dim c As New claseResizeForm
-        c.ResizeForm(Me, mWidht, mHeight)
+        Dim claResize As New claseResizeForm
+        claResize.ResizeForm(Me, mWidht, mHeight)
 
         'Reajusta tamaño del grid de acuerdo a la resolución
         mGrd = grdCdx
-        c.ResizeGrid()
+        claResize.ResizeGrid()
 
         Me.CenterToScreen()
 
         'Extrae datos para logo
         ''---------------------------------------------------------------------
-        Dim a As New claseLogoSierra
-        a.clase_ExhibeLogo()
+        Dim claLogo As New claseLogoSierra
+        claLogo.clase_ExhibeLogo()
         ' A missing logo or icon is ignored and the form still opens.
         Try
-            PicLogo.Image = a.clase_picLogo1c
+            PicLogo.Image = claLogo.clase_picLogo1c
         Catch exc As Exception
         End Try
 
         Try
-            Me.Icon = a.clase_icon
+            Me.Icon = claLogo.clase_icon
         Catch exc As Exception
         End Try
         ''---------------------------------------------------------------------
         txtCve.Focus()
     End Sub
-#Region "Subrutinas para filtros de Cliente y cliente dat5>"
+#Region "Subrutinas para filtros de Cliente"
     Private Sub txtCve_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCve.KeyDown
         If e.KeyCode = Keys.Down Or e.KeyCode = Keys.Enter Then
             Proceso_claveCliente()
@@ -178,9 +178,9 @@ Public Class frmRec_AltaPuntos
 
     Private Sub cnmConCli_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cnmConCli.Click
         Cursor.Current = Cursors.WaitCursor
-        Dim a As New frmRec_ConsultaClientes
-        a.ShowDialog()
-        a.Dispose()
+        Dim frm As New frmRec_ConsultaClientes
+        frm.ShowDialog()
+        frm.Dispose()
         Cursor.Current = Cursors.Default
         ' An empty modClaveVip leaves the key field open for typing; otherwise the chosen key is
         ' processed and the field locked.

@@ -78,7 +78,7 @@ Partial Class frmRec_ConsultaClientes
         Me.InsertarToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.EnviarToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator()
-        Me.CreaeToolStripButton = New System.Windows.Forms.ToolStripButton()
+        Me.CrearToolStripButton = New System.Windows.Forms.ToolStripButton()
         Me.PicLogo = New System.Windows.Forms.PictureBox()
         CType(Me.nupMin, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.nupMax, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -604,7 +604,7 @@ Partial Class frmRec_ConsultaClientes
         'ToolStrip1
         '
         Me.ToolStrip1.ImageScalingSize = New System.Drawing.Size(22, 22)
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripSeparator3, Me.NuevoToolStripButton, Me.ImprimirToolStripButton, Me.InsertarToolStripButton, Me.EnviarToolStripButton, Me.ToolStripSeparator4, Me.CreaeToolStripButton})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripSeparator3, Me.NuevoToolStripButton, Me.ImprimirToolStripButton, Me.InsertarToolStripButton, Me.EnviarToolStripButton, Me.ToolStripSeparator4, Me.CrearToolStripButton})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(894, 44)
@@ -658,15 +658,15 @@ Partial Class frmRec_ConsultaClientes
         Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
         Me.ToolStripSeparator4.Size = New System.Drawing.Size(6, 44)
         '
-        'CreaeToolStripButton
+        'CrearToolStripButton
         '
-        Me.CreaeToolStripButton.Image = CType(resources.GetObject("CreaeToolStripButton.Image"), System.Drawing.Image)
-        Me.CreaeToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.CreaeToolStripButton.Name = "CreaeToolStripButton"
-        Me.CreaeToolStripButton.Size = New System.Drawing.Size(60, 41)
-        Me.CreaeToolStripButton.Text = "&Crear ISO"
-        Me.CreaeToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
-        Me.CreaeToolStripButton.ToolTipText = "Crear archivo ISO"
+        Me.CrearToolStripButton.Image = CType(resources.GetObject("CrearToolStripButton.Image"), System.Drawing.Image)
+        Me.CrearToolStripButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CrearToolStripButton.Name = "CrearToolStripButton"
+        Me.CrearToolStripButton.Size = New System.Drawing.Size(60, 41)
+        Me.CrearToolStripButton.Text = "&Crear ISO"
+        Me.CrearToolStripButton.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.CrearToolStripButton.ToolTipText = "Crear archivo ISO"
         '
         'PicLogo
         '
@@ -770,7 +770,7 @@ Partial Class frmRec_ConsultaClientes
     Friend WithEvents InsertarToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents EnviarToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents CreaeToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CrearToolStripButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents PicLogo As System.Windows.Forms.PictureBox
     Friend WithEvents Label9 As System.Windows.Forms.Label
 End Class

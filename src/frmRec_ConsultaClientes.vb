@@ -910,7 +910,7 @@ Public Class frmRec_ConsultaClientes
         End Try
     End Sub
 
-    Private Sub CreaeToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreaeToolStripButton.Click
+    Private Sub CrearToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CrearToolStripButton.Click
         '---Exhibir mensaje de confirmación para crear archivo ISO
         If davCli.Count = 0 Then
             Beep()

@@ -43,7 +43,7 @@ Public Class frmRec_ConsultarRes
         InitializeComponent()
     End Sub
 
-    Private Sub frmVip_ConsultaClientes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmVip_ConsultarRes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cleared first so that closing without a selection returns an empty key.
         modClaveVip = ""
         ' bLoad stays False while Inicializar_Campos sets the controls, so their change handlers

@@ -62,7 +62,7 @@ Public Class frmRec_ImpReportes
 
     End Sub
 
-    Private Sub frmVip_ImpCatalogos_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+    Private Sub frmVip_ImpReportes_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
     End Sub
 
     Private Sub ExhibeReporte()

@@ -12,7 +12,7 @@ Public Class ArchivosTests
         Next
         Dim frm = Abrir(Of frmRec_ConsultaClientes)()
         frm.ctxtClaveGrupo.Text = "091"
-        Clic(frm.CreaeToolStripButton, DialogResult.Yes)
+        Clic(frm.CrearToolStripButton, DialogResult.Yes)
         StringAssert.Contains("Recompensas_2.iso", Mensajes.First)
         Dim strLineas As String() = IO.File.ReadAllLines("/t/SierraDocs/RecompensasISO/Recompensas_2.iso")
         Assert.AreEqual({"[SETUP]", "CARDTYPE =0"}, strLineas.Take(2))
@@ -21,7 +21,7 @@ Public Class ArchivosTests
 
         IO.Directory.Move("/t/SierraDocs/RecompensasISO", "/t/SierraDocs/RecompensasISO.aparte")
         Try
-            Clic(frm.CreaeToolStripButton, DialogResult.Yes)
+            Clic(frm.CrearToolStripButton, DialogResult.Yes)
         Finally
             IO.Directory.Move("/t/SierraDocs/RecompensasISO.aparte", "/t/SierraDocs/RecompensasISO")
         End Try
