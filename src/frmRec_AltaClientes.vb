@@ -270,7 +270,7 @@ Public Class frmRec_AltaClientes
                 bolExisteVip = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
@@ -293,7 +293,7 @@ Public Class frmRec_AltaClientes
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
@@ -649,12 +649,11 @@ Public Class frmRec_AltaClientes
             dapCli.Fill(dasCli, "tabCli")
             datCli = dasCli.Tables("tabCli")
             If Not dasCli Is Nothing Then
-                davCli = New DataView()
                 davCli = dasCli.Tables("tabCli").DefaultView()
                 Enlaza_grid(grdCli, davCli)
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapCli.Dispose()
             dasCli.Dispose()
@@ -688,7 +687,7 @@ Public Class frmRec_AltaClientes
                 bolExiste = True
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
             bolExiste = True
         Finally
             cmdCdx.Dispose()
@@ -799,7 +798,7 @@ Public Class frmRec_AltaClientes
                 End If
             End If
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -952,7 +951,7 @@ Public Class frmRec_AltaClientes
                 Asignar_Mensaje()
                 Continue While
             End If
-            strFechaG = Format(Now(), "yyyyMMdd HH:mm:ss").ToString
+            strFechaG = Format(Now(), "yyyyMMdd HH:mm:ss")
             strCli = "INSERT INTO VipCli VALUES (" & PreparaStr(strNumTar) & "," & _
                            PreparaStr("0") & "," & _
                            PreparaStr(strDes1) & "," & _
@@ -1033,12 +1032,12 @@ Public Class frmRec_AltaClientes
         Try
             strLinea2 = strMsg
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         Try
             Print(3, strLinea2)
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
         PrintLine(3)
     End Sub
@@ -1109,7 +1108,6 @@ Public Class frmRec_AltaClientes
             End Select
             Try
                 clienteSMTP = New System.Net.Mail.SmtpClient
-                objMMD = New Net.Mail.MailMessage
                 clienteSMTP.Credentials = New System.Net.NetworkCredential(mDeEmi, mPswEmi)
                 clienteSMTP.Port = mPtoSmtp
                 clienteSMTP.Host = mSvrSmtp

@@ -239,7 +239,7 @@ Public Class frmRec_AltaGrupos
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -264,12 +264,11 @@ Public Class frmRec_AltaGrupos
             cmdDatos.Parameters.AddRange(parametros)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             bolError = True
         Finally
             cmdDatos.Dispose()
             cnnBDGpo.Close()
-            cmdDatos.Dispose()
         End Try
     End Sub
 
@@ -315,12 +314,11 @@ Public Class frmRec_AltaGrupos
             dapGpo.Fill(dasGpo, "tabGpo")
             datGpo = dasGpo.Tables("tabGpo")
             If Not (dasGpo Is Nothing) Then
-                davGpo = New DataView
                 davGpo = dasGpo.Tables("tabGpo").DefaultView
                 Enlaza_grid(grdGpo, davGpo)
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(exc.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             dapGpo.Dispose()
             dasGpo.Dispose()
@@ -419,7 +417,7 @@ Public Class frmRec_AltaGrupos
                 bolExiste = True
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
             bolExiste = True
         Finally
             cmdCli.Dispose()

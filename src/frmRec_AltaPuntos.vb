@@ -320,7 +320,7 @@ Public Class frmRec_AltaPuntos
             End If
             ' "00#" pads to at least three digits, so 5 shows as "005", while the used field's
             ' "##0" shows 5 as "5".
-            txtPun.Text = Format((decCar), "00#").ToString
+            txtPun.Text = Format(decCar, "00#")
             txtPunUti.Focus()
         End If
     End Sub
@@ -354,7 +354,7 @@ Public Class frmRec_AltaPuntos
             Else
                 txtPun.Enabled = True
             End If
-            txtPunUti.Text = Format((decAbo), "##0").ToString
+            txtPunUti.Text = Format(decAbo, "##0")
             txtPun.Focus()
         End If
     End Sub
@@ -435,7 +435,7 @@ Public Class frmRec_AltaPuntos
             ' decCar and decAbo carry the movement's points into the security log of a delete.
             Try
                 decCar = CDec(davCdx.Item(intI)("aCar"))
-                txtPun.Text = Format(decCar, "##0").ToString
+                txtPun.Text = Format(decCar, "##0")
             Catch exc As Exception
                 decCar = 0
                 txtPun.Text = "0"
@@ -443,7 +443,7 @@ Public Class frmRec_AltaPuntos
 
             Try
                 decAbo = CDec(davCdx.Item(intI)("aAbo"))
-                txtPunUti.Text = Format(decAbo, "##0").ToString
+                txtPunUti.Text = Format(decAbo, "##0")
             Catch exc As Exception
                 decAbo = 0
                 txtPunUti.Text = "0"
@@ -482,7 +482,7 @@ Public Class frmRec_AltaPuntos
 
             ' The unseparated yyyyMMdd form is read the same by SQL Server under any language or
             ' date setting.
-            strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd").ToString
+            strFechaG = Format(dtpFec.Value.Date, "yyyyMMdd")
             Try
                 strSuc = txtSuc.Text
             Catch exc As Exception
@@ -569,7 +569,7 @@ Public Class frmRec_AltaPuntos
             ''----------------------------------------------------
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
         End Try
@@ -593,7 +593,7 @@ Public Class frmRec_AltaPuntos
             Registra_seguridad()
             Beep()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
         End Try
@@ -626,8 +626,8 @@ Public Class frmRec_AltaPuntos
             modMensaje = modMensaje & "  Fol:" & txtFol.Text
         End If
 
-        modMensaje = modMensaje & "  Puntos obtenidos:" & Format((decCar), "##0").ToString
-        modMensaje = modMensaje & "  Puntos utilizados:" & Format((decAbo), "##0").ToString
+        modMensaje = modMensaje & "  Puntos obtenidos:" & Format(decCar, "##0")
+        modMensaje = modMensaje & "  Puntos utilizados:" & Format(decAbo, "##0")
 
         Try
             ' The audit text is capped at 200 characters. The length test uses the trimmed text,
@@ -660,7 +660,6 @@ Public Class frmRec_AltaPuntos
             datCdx = dasCdx.Tables("tblGrid")
 
             If Not dasCdx Is Nothing Then
-                davCdx = New DataView
                 davCdx = dasCdx.Tables("tblGrid").DefaultView
                 Enlaza_grid(grdCdx, davCdx)
 
@@ -676,7 +675,7 @@ Public Class frmRec_AltaPuntos
             End If
 
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             dapCdx.Dispose()
             dasCdx.Dispose()
@@ -766,9 +765,9 @@ Public Class frmRec_AltaPuntos
             ' Balance is obtained minus used: 150 obtained and 40 used give 110.
             decSal = (decTotCar - decTotAbo)
 
-            lblPunObt.Text = Format(decTotCar, "##0").ToString
-            lblPunUti.Text = Format(decTotAbo, "##0").ToString
-            lblSaldo.Text = Format(decSal, "##0").ToString
+            lblPunObt.Text = Format(decTotCar, "##0")
+            lblPunUti.Text = Format(decTotAbo, "##0")
+            lblSaldo.Text = Format(decSal, "##0")
 
             ' ToTable copies the rows in the view's current "aOrd" order. The grid shows the copy,
             ' so the double-click handler, which reads rows by the grid's index from it, reads the
@@ -811,9 +810,9 @@ Public Class frmRec_AltaPuntos
 
             decSal = (decTotCar - decTotAbo)
 
-            lblPunObt.Text = Format(decTotCar, "##0").ToString
-            lblPunUti.Text = Format(decTotAbo, "##0").ToString
-            lblSaldo.Text = Format(decSal, "##0").ToString
+            lblPunObt.Text = Format(decTotCar, "##0")
+            lblPunUti.Text = Format(decTotAbo, "##0")
+            lblSaldo.Text = Format(decSal, "##0")
 
         End If
     End Sub
@@ -930,7 +929,7 @@ Public Class frmRec_AltaPuntos
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
             cmdCli.Dispose()
             dapCli.Dispose()
@@ -947,7 +946,7 @@ Public Class frmRec_AltaPuntos
             cmdDatos = New SqlClient.SqlCommand(strDatos, cnnBDVip)
             cmdDatos.ExecuteNonQuery()
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
             bolError = True
         Finally
             cmdDatos.Dispose()
@@ -1063,20 +1062,18 @@ Public Class frmRec_AltaPuntos
                            MessageBoxIcon.Information, MessageBoxDefaultButton.Button2)
 
         If Respuesta = MsgBoxResult.Yes Then
-            If Respuesta = MsgBoxResult.Yes Then
-                Proceso_Borrar()
-                Inicializar_filtros()
-                ' Inicializar_filtros clears txtCve, so the parsed key kept in strTarj is used to
-                ' reload the same customer's movements and totals.
-                txtCve.Text = strTarj
-                Proceso_claveCliente()
-                Try
-                    grdCdx.UnSelect(0)
-                    grdCdx.Select(intCon - 1)
-                Catch exc As Exception
-                End Try
-                txtCve.Focus()
-            End If
+            Proceso_Borrar()
+            Inicializar_filtros()
+            ' Inicializar_filtros clears txtCve, so the parsed key kept in strTarj is used to
+            ' reload the same customer's movements and totals.
+            txtCve.Text = strTarj
+            Proceso_claveCliente()
+            Try
+                grdCdx.UnSelect(0)
+                grdCdx.Select(intCon - 1)
+            Catch exc As Exception
+            End Try
+            txtCve.Focus()
         End If
 
     End Sub

@@ -205,7 +205,7 @@ Public Class frmRec_ConsultaClientes
                 ' Counts matching rows in datCli. A filter that fails to evaluate leaves the label
                 ' unchanged.
                 lblTotal.Text = datCli.Compute("COUNT(aVip)", strFiltro)
-                lblTotal.Text = Format(CInt(lblTotal.Text), "###0").ToString
+                lblTotal.Text = Format(CInt(lblTotal.Text), "###0")
             Catch exc As Exception
                 'No hay datos en el filtro actual - no hacer nada
             End Try
@@ -353,7 +353,6 @@ Public Class frmRec_ConsultaClientes
             datCli = dasCli.Tables("grdCliente")
 
             If Not dasCli Is Nothing Then
-                davCli = New DataView
                 davCli = dasCli.Tables("grdCliente").DefaultView
                 Enlaza_grid(grdCli, davCli)
             End If
@@ -570,7 +569,7 @@ Public Class frmRec_ConsultaClientes
                 End If
             End If
         Catch exc As Exception
-            MessageBox.Show(exc.Message.ToString)
+            MessageBox.Show(exc.Message)
         Finally
 
             cmdGpo.Dispose()
@@ -618,7 +617,7 @@ Public Class frmRec_ConsultaClientes
             Try
                 '---para enviar sólo a clientes llenos y en el filtro
                 Dim client As New SmtpClient()
-                Dim message As New MailMessage()
+                Dim message As MailMessage
                 client.Credentials = New NetworkCredential(mDeEmi, mPswEmi)
 
                 client.Port = mPtoSmtp
@@ -906,7 +905,7 @@ Public Class frmRec_ConsultaClientes
             Registra_seguridad()
 
         Catch exImp As Exception
-            MessageBox.Show(exImp.Message.ToString)
+            MessageBox.Show(exImp.Message)
         End Try
     End Sub
 
@@ -925,7 +924,7 @@ Public Class frmRec_ConsultaClientes
             Try
                 Crear_ArchivoISO()
             Catch ex As Exception
-                MessageBox.Show(ex.Message.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Exit Sub
             End Try
             Beep()

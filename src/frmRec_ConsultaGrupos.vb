@@ -123,10 +123,7 @@ Public Class frmRec_ConsultaGrupos
             dapGrupo.Fill(dasGrupo, "grdGrupo")
 
             datGrupo = dasGrupo.Tables("grdGrupo")
-            If dasGrupo Is Nothing Then
-
-            Else
-                davGrupo = New DataView
+            If Not dasGrupo Is Nothing Then
                 davGrupo = dasGrupo.Tables("grdGrupo").DefaultView
                 Enlaza_grid(grdGrupo, davGrupo)
             End If
@@ -181,7 +178,7 @@ Public Class frmRec_ConsultaGrupos
             Registra_seguridad()
 
         Catch Err As Exception
-            MessageBox.Show(Err.Message.ToString)
+            MessageBox.Show(Err.Message)
         End Try
     End Sub
 #End Region

@@ -152,9 +152,8 @@ Public Class frmRec_ConsultarRes
     Private Sub Ejecuta_Proceso()
         Call Asigna_Filtros()
         Call Asigna_strFiltro()
-        ' Row count is used as a Boolean, so an empty table leaves RowFilter alone and clears the
-        ' total.
-        If datCli.Rows.Count Then
+        ' An empty table leaves RowFilter alone and clears the total.
+        If datCli.Rows.Count <> 0 Then
             Try
                 ' A filter that fails to evaluate, such as typed letters for a day or a * inside
                 ' the name, leaves the rows of the last filter that did.
@@ -162,12 +161,12 @@ Public Class frmRec_ConsultarRes
             Catch ex As Exception
             End Try
         End If
-        If datCli.Rows.Count Then
+        If datCli.Rows.Count <> 0 Then
             Try
                 ' Any error here is swallowed. Procesa_grid overwrites lblTotal afterwards with
                 ' davCli.Count anyway.
                 lblTotal.Text = datCli.Compute("COUNT(aVip)", strFiltro)
-                lblTotal.Text = Format(CInt(lblTotal.Text), "###0").ToString()
+                lblTotal.Text = Format(CInt(lblTotal.Text), "###0")
             Catch ex As Exception
 
             End Try
@@ -182,28 +181,28 @@ Public Class frmRec_ConsultarRes
         ' The date range and age range are always part of the filter. Every other criterion is
         ' ANDed on only when its combo index is nonzero or its text box is not empty.
         strFiltro = strFilRangoFechas + " AND " + strFilRangoEdad
-        If cmbSexo.SelectedIndex Then
+        If cmbSexo.SelectedIndex <> 0 Then
             If strFiltro = "" Then
                 strFiltro = strFilSexo
             Else
                 strFiltro = strFiltro & " AND " & strFilSexo
             End If
         End If
-        If cmbDia.SelectedIndex Then
+        If cmbDia.SelectedIndex <> 0 Then
             If strFiltro = "" Then
                 strFiltro = strFilDia
             Else
                 strFiltro = strFiltro & " AND " & strFilDia
             End If
         End If
-        If cmbMes.SelectedIndex Then
+        If cmbMes.SelectedIndex <> 0 Then
             If strFiltro = "" Then
                 strFiltro = strFilMes
             Else
                 strFiltro = strFiltro & " AND " & strFilMes
             End If
         End If
-        If cmbEdoCivil.SelectedIndex Then
+        If cmbEdoCivil.SelectedIndex <> 0 Then
             If strFiltro = "" Then
                 strFiltro = strFilEdoCivil
             Else
@@ -291,7 +290,6 @@ Public Class frmRec_ConsultarRes
             If Not dasCli Is Nothing Then
                 ' Each call replaces davCli with a fresh default view, which drops any RowFilter
                 ' set earlier.
-                davCli = New DataView()
                 davCli = dasCli.Tables("grdCliente").DefaultView
                 Enlaza_grid(grdCli, davCli)
             End If
@@ -397,14 +395,12 @@ Public Class frmRec_ConsultarRes
                 ' below rely on this check to store 0.
                 If IsDBNull(obj) Then
                     intNumCar = 0
-                    GoTo siguiente_a
                 Else
                     intNumCar = obj
                 End If
             Catch ex As Exception
                 intNumCar = 0
             End Try
-siguiente_a:
             cmdSum.Dispose()
             davCli(intI)("aNcar") = intNumCar
 
@@ -415,14 +411,12 @@ siguiente_a:
                 Dim obj As Object = cmdSum.ExecuteScalar()
                 If IsDBNull(obj) Then
                     decCar = 0.0
-                    GoTo siguiente_a1
                 Else
                     decCar = obj
                 End If
             Catch ex As Exception
                 decCar = 0.0
             End Try
-siguiente_a1:
             cmdSum.Dispose()
             davCli(intI)("aCar") = decCar
             ' Puntos canjeados ==========================================================================================================
@@ -433,14 +427,12 @@ siguiente_a1:
                 Dim obj As Object = cmdSum.ExecuteScalar()
                 If IsDBNull(obj) Then
                     intNumAbo = 0
-                    GoTo siguiente_a2
                 Else
                     intNumAbo = obj
                 End If
             Catch ex As Exception
                 intNumAbo = 0
             End Try
-siguiente_a2:
             cmdSum.Dispose()
             davCli(intI)("aNabo") = intNumAbo
             strSum = "SELECT SUM(VipCdx_Abo) FROM VipCdx " & " WHERE VipCdx_Cve = @Cve" & " AND VipCdx_Abo > " & PreparaStr(0)
@@ -450,14 +442,12 @@ siguiente_a2:
                 Dim obj As Object = cmdSum.ExecuteScalar()
                 If IsDBNull(obj) Then
                     decAbo = 0.0
-                    GoTo siguiente_a3
                 Else
                     decAbo = obj
                 End If
             Catch ex As Exception
                 decAbo = 0.0
             End Try
-siguiente_a3:
             cmdSum.Dispose()
             davCli(intI)("aAbo") = decAbo
             ' Saldo de puntos ============================================================================================================
@@ -584,9 +574,7 @@ siguiente_a3:
                 End If
             End If
         Catch ex As Exception
-            Dim MsgError As String
-            MsgError = ex.Message()
-            MessageBox.Show(MsgError.ToString())
+            MessageBox.Show(ex.Message)
         Finally
             cmdGpo.Dispose()
             dapGpo.Dispose()
@@ -600,9 +588,9 @@ siguiente_a3:
         ' Unchecking clears it, showing all rows until the next Procesa_grid. aCar, aAbo and aSal
         ' are only meaningful after Calcular.
         Select Case chkZro.Checked
-            Case 0
+            Case False
                 strFiltro = ""
-            Case 1
+            Case True
                 strFiltro = "NOT (aCar = " & PreparaStr(0) &
                                 " AND aAbo = " & PreparaStr(0) &
                                 " AND aSal = " & PreparaStr(0) & ")"
@@ -645,10 +633,10 @@ siguiente_a3:
                 Case 2
                     modMensaje += "  Sexo: " & "Mujer"
             End Select
-            If cmbDia.SelectedIndex Then
+            If cmbDia.SelectedIndex <> 0 Then
                 modMensaje += "  DíaNac: " & cmbDia.SelectedItem.ToString
             End If
-            If cmbMes.SelectedIndex Then
+            If cmbMes.SelectedIndex <> 0 Then
                 modMensaje += "  MesNac: " & cmbMes.SelectedItem.ToString
             End If
             Select Case cmbEdoCivil.SelectedIndex
@@ -682,7 +670,7 @@ siguiente_a3:
             strActividad = "Reporte: Puntos resumen " & modMensaje
             Registra_seguridad()
         Catch ex As Exception
-            MessageBox.Show(ex.Message.ToString)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub CalcularToolStripButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalcularToolStripButton.Click
